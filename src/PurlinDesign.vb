@@ -36,6 +36,7 @@ Module PurlinDesign
         Dim S As DataRow = ImportXML.SectionFetch(Section)
         Dim Z33, Z22 As Single
         Dim Md33, Md22 As Double
+        RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
         Do
 
             ' With VB's non-short-circuit And, True becomes -1 and -1 And n gives n. So any
@@ -87,8 +88,6 @@ Module PurlinDesign
 
 
             Dim SW As Double = A * 0.000001 * 7850 * 9.8 'per meter Length kN/m3 * m2
-            ' RoofAngle goes straight into Cos and Sin, which take radians. A value given in
-            ' degrees gives wrong components.
             Dim SW33 As Double = SW * Cos(RoofAngle)
             Dim SW22 As Double = SW * Sin(RoofAngle)
             ' SW is in N/m, so dividing by 1000 logs kN/m. For example, A = 870 mm² gives 870e-6 ×
@@ -107,7 +106,7 @@ Module PurlinDesign
 
             Dim LL As Single = LL_kNperm2 * 1000 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
-            Dim LL22 As Double = SW * Sin(RoofAngle)
+            Dim LL22 As Double = LL * Sin(RoofAngle)
             WriteCalc("LiveLoad along 33 : " & String.Format("{0} kN/m", Math.Round(LL33 / 1000, 3)), True)
             WriteCalc("LiveLoad along 22 : " & String.Format("{0} kN/m", Math.Round(LL22 / 1000, 3)), True)
 
@@ -476,6 +475,7 @@ Module PurlinDesign
         Dim LS As DataRow = ImportXML.SectionFetch(Section)
         Dim Z33, Z22 As Single
         Dim MD33, MD22 As Double
+        RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
         Do
 
             If Not IsNothing(OPCListBox) And Safe_Checks_Display.Count Then
@@ -523,7 +523,7 @@ Module PurlinDesign
 
             Dim LL As Single = LL_kNperm2 * 1000 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
-            Dim LL22 As Double = SW * Sin(RoofAngle)
+            Dim LL22 As Double = LL * Sin(RoofAngle)
 
             '+ve according to the direction in FBD the direction is not along the section normal
             Dim WindL As Single = Pressure_Nperm2 * PurlinSpacing_m
@@ -716,6 +716,7 @@ Module PurlinDesign
         Dim Z33, Z22 As Single
         Dim Md33, Md22 As Double
 
+        RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
         Do
 
             If Not IsNothing(OPCListBox) And Safe_Checks_Display.Count Then
@@ -774,7 +775,7 @@ Module PurlinDesign
 
             Dim LL As Single = LL_kNperm2 * 1000 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
-            Dim LL22 As Double = SW * Sin(RoofAngle)
+            Dim LL22 As Double = LL * Sin(RoofAngle)
             WriteCalc("LiveLoad along 33 : " & String.Format("{0} kN/m", Math.Round(LL33 / 1000, 3)), True)
             WriteCalc("LiveLoad along 22 : " & String.Format("{0} kN/m", Math.Round(LL22 / 1000, 3)), True)
 
@@ -1072,6 +1073,7 @@ Module PurlinDesign
         Dim Md33, Md22 As Double
 
 
+        RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
         Do
 
             If Not IsNothing(OPCListBox) And Safe_Checks_Display.Count Then
@@ -1123,7 +1125,7 @@ Module PurlinDesign
 
             Dim LL As Single = LL_kNperm2 * 1000 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
-            Dim LL22 As Double = SW * Sin(RoofAngle)
+            Dim LL22 As Double = LL * Sin(RoofAngle)
             WriteCalc("LiveLoad along 33 : " & String.Format("{0} kN/m", Math.Round(LL33 / 1000, 3)), True)
             WriteCalc("LiveLoad along 22 : " & String.Format("{0} kN/m", Math.Round(LL22 / 1000, 3)), True)
 

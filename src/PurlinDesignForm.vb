@@ -191,9 +191,9 @@ Public Class PurlinDesignForm
             MessageBox.Show("Design was not successful for the selection section type")
             Exit Sub
         End If
-        ' The stored name must contain the selected type string; for example "ISMC75" contains
-        ' "ISMC". This stops stepping through one type's list with another type's design routine.
-        If Not DesignedSection.Contains(ComboBox1.SelectedItem) Then
+        ' The stored name must be in the list now shown, which holds only the selected type's
+        ' sections. This stops stepping through one type's list with another type's design routine.
+        If Not ListBox1.Items.Contains(DesignedSection) Then
             MessageBox.Show("Previous Design Sections Different than the currect Section type selected for next section design,Change it")
             ComboBox1.DroppedDown = True
             Exit Sub

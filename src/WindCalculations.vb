@@ -533,10 +533,10 @@ Module WindCalculations
     End Function
     ''' <summary>
     ''' Linearly interpolates the pressure between the two rows of PressureHeightTable that bracket
-    ''' Height, so GeneratePressureTable must run first and heights must ascend. Only heights above
-    ''' the first row and up to the last give a real result: below the first row low stays Nothing,
-    ''' and at or beyond the ends low and high are the same row. For example, Height 12 uses the 10
-    ''' and 15 rows, 40% of the way from 10.
+    ''' Height, so GeneratePressureTable must run first and heights must ascend. Up to the first
+    ''' row's height the first row's pressure is returned, since k2 is constant there; beyond the
+    ''' last row low and high are the same row. For example, Height 12 uses the 10 and 15 rows, 40%
+    ''' of the way from 10.
     ''' </summary>
     Public Function Pressure(ByVal Height As Single) As Single 'Pressure N/m2
         Dim low As DataRow
@@ -548,8 +548,8 @@ Module WindCalculations
                     Exit For
                 End If
             Else
-                If Height < r.Item(0) Then
-                    Exit For
+                If Height <= r.Item(0) Then
+                    Return CSng(r.Item(1))
                 End If
             End If
             low = r

@@ -97,7 +97,7 @@ Public Class WindLoad
             Panel3.Visible = True
 
             ' The monoslope roof width includes the overhang, so B 10 with overhang 1 uses 11.
-            CpeRoof = CpeMonoRoof(CSng(BuildingSizeB.Text) + CSng(OverhangMono.Text), BuildingHeight.Text, RoofAngleTextBox.Text, WindAngleTextBox.Text, InvertWind.Checked)
+            CpeRoof = CpeMonoRoof(BuildingHeight.Text, CSng(BuildingSizeB.Text) + CSng(OverhangMono.Text), RoofAngleTextBox.Text, WindAngleTextBox.Text, InvertWind.Checked)
 
             ' Inverted wind swaps the labels, so H values appear where L normally sits and the
             ' reverse.
