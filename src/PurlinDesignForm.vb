@@ -160,7 +160,7 @@ Public Class PurlinDesignForm
             If result = DialogResult.Yes Then
                 WindImported = False
             Else
-                RoofSlope.Text = PRoofAngle
+                RoofSlope.Text = WRoofAngle
             End If
         End If
 
