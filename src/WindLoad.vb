@@ -196,13 +196,13 @@ Public Class WindLoad
     End Sub
 
     ''' <summary>
-    ''' Sends the roof angle, the governing roof coefficient and the design pressure at the building
-    ''' height back to the design. CpeRoof is filled only by Evaluate, which Activated triggers.
+    ''' Runs Generate and Evaluate on the current inputs, then sends the roof angle, the governing
+    ''' roof coefficient and the design pressure at the building height back to the design.
     ''' </summary>
     Private Sub WindLoad_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
-        Import_Wind(RoofAngleTextBox.Text, MaxCoeff(CpeRoof, Cpi), Pressure(BuildingHeight.Text))
-        WindImported = True
         GenerateButton.PerformClick()
         EvaluateButton.PerformClick()
+        Import_Wind(RoofAngleTextBox.Text, MaxCoeff(CpeRoof, Cpi), Pressure(BuildingHeight.Text))
+        WindImported = True
     End Sub
 End Class

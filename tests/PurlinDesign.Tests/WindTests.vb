@@ -80,9 +80,6 @@ Public Class WindTests
         Dim form = Wind()
         form.BuildingHeight.Text = "10"
         form.RoofAngleTextBox.Text = "20"
-        ' Activated runs these when the window comes forward.
-        form.GenerateButton.PerformClick()
-        form.EvaluateButton.PerformClick()
         form.Close()
 
         ' Height 10 on width 10, roof 20: E -0.7 with Cpi 0.2 gives 0.9. Speed 33, k2 1.05 and
