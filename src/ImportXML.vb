@@ -1,6 +1,7 @@
 Module ImportXML
     Private ReadOnly Dataset1 As New DataSet
     Dim SectionTypeDT As New DataTable
+    Dim SectionTypeDTs As New List(Of DataTable)
     Dim ISMC As New DataTable
     Dim ISMB As New DataTable
     Dim ISA As New DataTable
@@ -54,13 +55,14 @@ Module ImportXML
     Public Function Section_List(section_type As String) As List(Of String)
         Dim resList As New List(Of String)
         Dim sectionarr = Split(section_type, ",")
+        SectionTypeDTs.Clear()
         For Each sectionstring In sectionarr
             ' Matching is exact, so "ISMC, ISMB" skips " ISMB", and unknown names add nothing.
             Select Case sectionstring
                 Case "ISMC"
                     resList.AddRange(DataTableToSectionList(ISMC))
-                    ' The last recognised family in section_type becomes the table that all three
-                    ' fetch functions search. For "ISMC,ISMB" only ISMB labels can be found.
+                    ' The fetch functions search the listed family that holds the label, and the
+                    ' last recognised family for any other label.
                     SectionTypeDT = ISMC
                 Case "ISMB"
                     resList.AddRange(DataTableToSectionList(ISMB))
@@ -84,6 +86,7 @@ Module ImportXML
                     resList.AddRange(DataTableToSectionList(TATA_SQ_RECT))
                     SectionTypeDT = TATA_SQ_RECT
             End Select
+            If Not SectionTypeDTs.Contains(SectionTypeDT) Then SectionTypeDTs.Add(SectionTypeDT)
         Next
 
         Return resList
@@ -103,30 +106,38 @@ Module ImportXML
 
         Return resList
     End Function
+    Private Function FamilyOf(section As String) As DataTable
+        For Each DT In SectionTypeDTs
+            If DT.Rows.Find(section) IsNot Nothing Then Return DT
+        Next
+        Return SectionTypeDT
+    End Function
     Public Function SectionFetch(section As String) As DataRow
-        Dim resRow As DataRow = SectionTypeDT.Rows.Find(section)
+        Dim resRow As DataRow = FamilyOf(section).Rows.Find(section)
 
         Return resRow
     End Function
     Public Function NextSectionFetch(section As String) As DataRow
-        Dim resRow As DataRow = SectionTypeDT.Rows.Find(section)
+        Dim DT As DataTable = FamilyOf(section)
+        Dim resRow As DataRow = DT.Rows.Find(section)
 
         ' The next section is the following row in file order, so each family must be listed in
         ' the XML by ascending size. The last row returns itself, and an unknown label (index -1)
         ' returns the first row.
-        If SectionTypeDT.Rows.IndexOf(resRow) < SectionTypeDT.Rows.Count - 1 Then
-            Dim resvalue As DataRow = SectionTypeDT.Rows.Item(SectionTypeDT.Rows.IndexOf(resRow) + 1)
+        If DT.Rows.IndexOf(resRow) < DT.Rows.Count - 1 Then
+            Dim resvalue As DataRow = DT.Rows.Item(DT.Rows.IndexOf(resRow) + 1)
             Return resvalue
         Else
             Return resRow
         End If
     End Function
     Public Function PrevSectionFetch(section As String) As DataRow
-        Dim resRow As DataRow = SectionTypeDT.Rows.Find(section)
+        Dim DT As DataTable = FamilyOf(section)
+        Dim resRow As DataRow = DT.Rows.Find(section)
 
         ' An unknown label gives index -1 and returns Nothing. The first row returns itself.
-        If SectionTypeDT.Rows.IndexOf(resRow) > 0 Then
-            Dim resvalue As DataRow = SectionTypeDT.Rows.Item(SectionTypeDT.Rows.IndexOf(resRow) - 1)
+        If DT.Rows.IndexOf(resRow) > 0 Then
+            Dim resvalue As DataRow = DT.Rows.Item(DT.Rows.IndexOf(resRow) - 1)
             Return resvalue
         Else
             Return resRow

@@ -26,5 +26,12 @@ Public Class SectionTests
         Assert.Equal("ISMC75", ImportXML.PrevSectionFetch("ISMC75")("LABEL"))
         Assert.Equal("ISMC75", ImportXML.NextSectionFetch("ISMB100")("LABEL"))
         Assert.Null(ImportXML.PrevSectionFetch("ISMB100"))
+
+        ' Two families listed together: each label is found and stepped within its own family.
+        ImportXML.Section_List("ISMC,ISMB")
+        Assert.Equal("ISMC100", ImportXML.SectionFetch("ISMC100")("LABEL"))
+        Assert.Equal("ISMC125", ImportXML.NextSectionFetch("ISMC100")("LABEL"))
+        Assert.Equal("ISMB125", ImportXML.NextSectionFetch("ISMB100")("LABEL"))
+        ImportXML.Section_List("ISMC")
     End Sub
 End Class
