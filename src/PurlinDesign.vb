@@ -97,14 +97,14 @@ Module PurlinDesign
             'The Self weight is already in dead load
 
 
-            Dim SL As Single = SheetL_kNperm2 * 1000 'N/m
+            Dim SL As Single = SheetL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim SL33 As Double = SL * Cos(RoofAngle)
             Dim SL22 As Double = SL * Sin(RoofAngle)
             WriteCalc("SheetLoad along 33 : " & String.Format("{0} kN/m", Math.Round(SL33 / 1000, 3)), True)
             WriteCalc("SheetLoad along 22 : " & String.Format("{0} kN/m", Math.Round(SL22 / 1000, 3)), True)
 
 
-            Dim LL As Single = LL_kNperm2 * 1000 'N/m
+            Dim LL As Single = LL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
             Dim LL22 As Double = LL * Sin(RoofAngle)
             WriteCalc("LiveLoad along 33 : " & String.Format("{0} kN/m", Math.Round(LL33 / 1000, 3)), True)
@@ -517,11 +517,11 @@ Module PurlinDesign
             Dim SW22 As Double = SW * Sin(RoofAngle)
             'The Self weight is already in dead load
 
-            Dim SL As Single = SheetL_kNperm2 * 1000 'N/m
+            Dim SL As Single = SheetL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim SL33 As Double = SL * Cos(RoofAngle)
             Dim SL22 As Double = SL * Sin(RoofAngle)
 
-            Dim LL As Single = LL_kNperm2 * 1000 'N/m
+            Dim LL As Single = LL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
             Dim LL22 As Double = LL * Sin(RoofAngle)
 
@@ -766,14 +766,14 @@ Module PurlinDesign
             'The Self weight is already in dead load
 
 
-            Dim SL As Single = SheetL_kNperm2 * 1000 'N/m
+            Dim SL As Single = SheetL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim SL33 As Double = SL * Cos(RoofAngle)
             Dim SL22 As Double = SL * Sin(RoofAngle)
             WriteCalc("SheetLoad along 33 : " & String.Format("{0} kN/m", Math.Round(SL33 / 1000, 3)), True)
             WriteCalc("SheetLoad along 22 : " & String.Format("{0} kN/m", Math.Round(SL22 / 1000, 3)), True)
 
 
-            Dim LL As Single = LL_kNperm2 * 1000 'N/m
+            Dim LL As Single = LL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
             Dim LL22 As Double = LL * Sin(RoofAngle)
             WriteCalc("LiveLoad along 33 : " & String.Format("{0} kN/m", Math.Round(LL33 / 1000, 3)), True)
@@ -1116,14 +1116,14 @@ Module PurlinDesign
             'The Self weight is already In dead LOad
 
 
-            Dim SL As Single = SheetL_kNperm2 * 1000 'N/m
+            Dim SL As Single = SheetL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim SL33 As Double = SL * Cos(RoofAngle)
             Dim SL22 As Double = SL * Sin(RoofAngle)
             WriteCalc("SheetLoad along 33 : " & String.Format("{0} kN/m", Math.Round(SL33 / 1000, 3)), True)
             WriteCalc("SheetLoad along 22 : " & String.Format("{0} kN/m", Math.Round(SL22 / 1000, 3)), True)
 
 
-            Dim LL As Single = LL_kNperm2 * 1000 'N/m
+            Dim LL As Single = LL_kNperm2 * 1000 * PurlinSpacing_m 'N/m
             Dim LL33 As Double = LL * Cos(RoofAngle) 'LL is Vertical
             Dim LL22 As Double = LL * Sin(RoofAngle)
             WriteCalc("LiveLoad along 33 : " & String.Format("{0} kN/m", Math.Round(LL33 / 1000, 3)), True)

@@ -14,11 +14,11 @@ Public Class DesignTests
         Assert.Contains("- Trial Section: " & label & " -", form.CheckedListBox1.Items.Cast(Of String)())
         Assert.Equal(PurlinDesign.Moment33 / 1000 / 1000, CDbl(form.M33.Text), 3)
         Assert.Equal(PurlinDesign.SectionMod22 / 1000, CDbl(form.Z22.Text), 3)
-        ' Slope 10 degrees: the live load of 0.73 kN/m resolves to 0.719 across and 0.127 along the roof.
+        ' Slope 10 degrees: the live load of 0.73 kN/m2 over 1.5 m is 1.095 kN/m, 1.078 across and 0.19 along the roof.
         If logged Then
             Assert.Contains("Trial Section:" & label, form.Calculations.Text)
-            Assert.Contains("LiveLoad along 33 : 0.719 kN/m", form.Calculations.Text)
-            Assert.Contains("LiveLoad along 22 : 0.127 kN/m", form.Calculations.Text)
+            Assert.Contains("LiveLoad along 33 : 1.078 kN/m", form.Calculations.Text)
+            Assert.Contains("LiveLoad along 22 : 0.19 kN/m", form.Calculations.Text)
         End If
     End Sub
 
@@ -26,7 +26,7 @@ Public Class DesignTests
     Sub ACheckThatDoesNotMoveOnLeavesItUnableToDesign()
         Dim form = Design()
         form.ComboBox1.SelectedItem = "ISA"
-        form.PurlinSpan.Text = "2.4"
+        form.PurlinSpan.Text = "2.2"
         form.Design.PerformClick()
 
         ' ISA60X60X6 passes every check that moves on, so the search stops there, but its 60/6
@@ -40,11 +40,11 @@ Public Class DesignTests
         Dim form = Design()
         form.ComboBox1.SelectedItem = "TATA_RECTANGLE"
         form.Design.PerformClick()
-        Assert.Equal("Designed Safely  TATABOX_96X48X3.2", form.Label6.Text)
+        Assert.Equal("Designed Safely  TATABOX_100X50X4", form.Label6.Text)
 
         form.NextSection.PerformClick()
-        Assert.Equal("Designed Safely  TATABOX_100X50X4", form.Label6.Text)
-        Assert.Equal("TATABOX_100X50X4", form.ListBox1.SelectedItem)
+        Assert.Equal("Designed Safely  TATABOX_122X61X3.6", form.Label6.Text)
+        Assert.Equal("TATABOX_122X61X3.6", form.ListBox1.SelectedItem)
     End Sub
 
     <Fact>
