@@ -874,11 +874,11 @@ Module PurlinDesign
                 Safe_Checks_Display.Add("Slenderness Check 33", True)
                 WriteCalc("Table 3 Slenderness Check 33 Direction" & "-" & " " & Span_m * 1000 & " / " & R33 & " = " & Math.Round(Span_m * 1000 / R33, 3) & " " & "<  250 - Satisfied", True)
             Else
-                Safe_Checks_Design.Add("Slenderness Check 33", False)
+                Safe_Checks_Display.Add("Slenderness Check 33", False)
                 WriteCalc("Table 3 Slenderness Check 33 Direction" & "-" & " " & Span_m * 1000 & " / " & R33 & " = " & Math.Round(Span_m * 1000 / R33, 3) & " " & ">  250 - Not Satisfied", True)
                 If SlendernessCheck Then
 
-                    Safe_Checks_Display.Add("Slenderness Check 33", False)
+                    Safe_Checks_Design.Add("Slenderness Check 33", False)
                     Dim NextSection As DataRow = ImportXML.NextSectionFetch(Section)
                     If NextSection("LABEL") = BS("LABEL") Then
                         MsgBox("List of Sections Ended")

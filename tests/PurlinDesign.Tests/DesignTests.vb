@@ -36,6 +36,21 @@ Public Class DesignTests
     End Sub
 
     <Fact>
+    Sub SlendernessLeftUncheckedDoesNotStopABoxDesign()
+        Dim form = Design()
+        form.ComboBox1.SelectedItem = "ISB"
+        form.PurlinSpacing.Text = "0.2"
+        form.TextBox2.Text = "0"
+        form.Deflection.Text = "120"
+        form.SlendernessCheckBox.Checked = False
+        form.Design.PerformClick()
+
+        ' Over 4 m, ISB40X40X3.2 passes every other check, but 4000 / 15.08 > 250 about both axes.
+        Assert.Equal("Designed Safely  ISB40X40X3.2", form.Label6.Text)
+        Assert.Contains("Table 3 Slenderness Check 33 Direction- 4000 / 15.08 = 265.252 >  250 - Not Satisfied", form.Calculations.Text)
+    End Sub
+
+    <Fact>
     Sub CheckNextSectionDesignsFromTheFollowingSection()
         Dim form = Design()
         form.ComboBox1.SelectedItem = "TATA_RECTANGLE"
