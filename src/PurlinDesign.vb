@@ -37,6 +37,8 @@ Module PurlinDesign
         Dim Z33, Z22 As Single
         Dim Md33, Md22 As Double
         RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
+        ' The last run's checks are already shown, so the first trial has none to flush.
+        Safe_Checks_Display = New Dictionary(Of String, Boolean)
         Do
 
             ' With VB's non-short-circuit And, True becomes -1 and -1 And n gives n. So any
@@ -476,6 +478,7 @@ Module PurlinDesign
         Dim Z33, Z22 As Single
         Dim MD33, MD22 As Double
         RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
+        Safe_Checks_Display = New Dictionary(Of String, Boolean)
         Do
 
             If Not IsNothing(OPCListBox) And Safe_Checks_Display.Count Then
@@ -717,6 +720,7 @@ Module PurlinDesign
         Dim Md33, Md22 As Double
 
         RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
+        Safe_Checks_Display = New Dictionary(Of String, Boolean)
         Do
 
             If Not IsNothing(OPCListBox) And Safe_Checks_Display.Count Then
@@ -1074,6 +1078,7 @@ Module PurlinDesign
 
 
         RoofAngle = RoofAngle * PI / 180 'degrees to radians for Cos and Sin
+        Safe_Checks_Display = New Dictionary(Of String, Boolean)
         Do
 
             If Not IsNothing(OPCListBox) And Safe_Checks_Display.Count Then
