@@ -167,6 +167,8 @@ Public Class WindLoad
             OverhangMono.Visible = False
             OverhangMonoLabel.Visible = False
         End If
+        ' The roof angle is checked again against the limit of the roof type now chosen.
+        RoofAngleTextBox_TextChanged(sender, e)
 
     End Sub
 
