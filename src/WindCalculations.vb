@@ -54,7 +54,8 @@ Module WindCalculations
         Table2.Rows.Add(450, 1.35, 1.35, 1.35, 1.33)
         Table2.Rows.Add(500, 1.35, 1.35, 1.35, 1.34)
 
-        WindLoad.TerrainCategoryCombo.Items.Clear()
+        ' Unbinding clears a combo box's items; Items.Clear throws once DataSource is set.
+        WindLoad.TerrainCategoryCombo.DataSource = Nothing
         ' The dictionaries are cleared first because Add throws on a duplicate key when this runs
         ' again.
         ComboTableTerrain.Clear()
@@ -69,7 +70,7 @@ Module WindCalculations
         WindLoad.TerrainCategoryCombo.DisplayMember = "Value"
         WindLoad.TerrainCategoryCombo.ValueMember = "Key"
 
-        WindLoad.k4Combo.Items.Clear()
+        WindLoad.k4Combo.DataSource = Nothing
         ImportanceFactor.Clear()
         ImportanceFactor.Add("1.0", "All other structures")
         ImportanceFactor.Add("1.15", "Industrial structures")
@@ -78,7 +79,7 @@ Module WindCalculations
         WindLoad.k4Combo.DisplayMember = "Value"
         WindLoad.k4Combo.ValueMember = "Key"
 
-        WindLoad.kdCombo.Items.Clear()
+        WindLoad.kdCombo.DataSource = Nothing
         DirectionalityFactor.Clear()
         DirectionalityFactor.Add("0.9", "Triangular, Rectangular")
         DirectionalityFactor.Add("1.0", "Circular Or near-circular")
@@ -86,7 +87,7 @@ Module WindCalculations
         WindLoad.kdCombo.DisplayMember = "Value"
         WindLoad.kdCombo.ValueMember = "Key"
 
-        WindLoad.kaCombo.Items.Clear()
+        WindLoad.kaCombo.DataSource = Nothing
         AreaAveragingFactor.Clear()
         AreaAveragingFactor.Add("1", "Tributary Area <10 m2")
         AreaAveragingFactor.Add("0.9", "Tributary Area 25 m2")
@@ -95,7 +96,7 @@ Module WindCalculations
         WindLoad.kaCombo.DisplayMember = "Value"
         WindLoad.kaCombo.ValueMember = "Key"
 
-        WindLoad.ComboBox2.Items.Clear()
+        WindLoad.ComboBox2.DataSource = Nothing
         CpiCombo.Clear()
         CpiCombo.Add("0.2", "<5%")
         CpiCombo.Add("0.5", "5% - 20%")
@@ -104,7 +105,7 @@ Module WindCalculations
         WindLoad.ComboBox2.DisplayMember = "Value"
         WindLoad.ComboBox2.ValueMember = "Key"
 
-        WindLoad.ComboBox3.Items.Clear()
+        WindLoad.ComboBox3.DataSource = Nothing
         CpiOpeningCombo.Clear()
         CpiOpeningCombo.Add("OB", "Opening in B")
         CpiOpeningCombo.Add("OL", "Opening in L")
@@ -113,7 +114,7 @@ Module WindCalculations
         WindLoad.ComboBox3.DisplayMember = "Value"
         WindLoad.ComboBox3.ValueMember = "Key"
 
-        WindLoad.ComboBox4.Items.Clear()
+        WindLoad.ComboBox4.DataSource = Nothing
         CpiWindOpeningCombo.Clear()
         CpiWindOpeningCombo.Add("W", "Wind towards Opening")
         CpiWindOpeningCombo.Add("WO", "Wind opposite to Opening")
