@@ -4,6 +4,7 @@
 ''' </summary>
 Module WindGraphics
     Public pen1 As New Pen(Color.Black, 1)
+    Public font1 As New Font("Arial", 10)
 
     Public Graphics1 As System.Drawing.Graphics
     Public Graphics2 As System.Drawing.Graphics
@@ -24,6 +25,8 @@ Module WindGraphics
         ' clockwise on screen, and 0 means wind blowing left to right.
         m.RotateAt(Angle, p)
         Graphics1.Transform = m
+        ' The surface keeps its own copy of the matrix.
+        m.Dispose()
 
         Graphics1.DrawLine(pen1, 0, 80, 75, 80)
         Graphics1.DrawLine(pen1, 40, 70, 75, 80)
@@ -31,7 +34,7 @@ Module WindGraphics
 
 
         ' Drawn under the rotation, so the label turns with the arrow.
-        Graphics1.DrawString($"Wind {Angle}°", New Font("Arial", 10), pen1.Brush, 0, 55)
+        Graphics1.DrawString($"Wind {Angle}°", font1, pen1.Brush, 0, 55)
 
 
     End Sub
@@ -55,11 +58,12 @@ Module WindGraphics
         Dim p As New PointF(75, 80)
         m.RotateAt(Angle, p)
         Graphics2.Transform = m
+        m.Dispose()
         Graphics2.DrawLine(pen1, 0, 80, 75, 80)
         Graphics2.DrawLine(pen1, 40, 70, 75, 80)
         Graphics2.DrawLine(pen1, 40, 90, 75, 80)
 
-        Graphics2.DrawString($"Wind {Angle}°", New Font("Arial", 10), pen1.Brush, 0, 55)
+        Graphics2.DrawString($"Wind {Angle}°", font1, pen1.Brush, 0, 55)
 
     End Sub
 
@@ -89,11 +93,12 @@ Module WindGraphics
         Dim p As New PointF(75, 80)
         m.RotateAt(Angle, p)
         Graphics3.Transform = m
+        m.Dispose()
 
         Graphics3.DrawLine(pen1, 0, 80, 75, 80)
         Graphics3.DrawLine(pen1, 40, 70, 75, 80)
         Graphics3.DrawLine(pen1, 40, 90, 75, 80)
-        Graphics3.DrawString($"Wind {Angle}°", New Font("Arial", 10), pen1.Brush, 0, 55)
+        Graphics3.DrawString($"Wind {Angle}°", font1, pen1.Brush, 0, 55)
 
     End Sub
 
