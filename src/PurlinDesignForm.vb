@@ -2,7 +2,7 @@ Public Class PurlinDesignForm
 
     Dim FormLoaded As Boolean
     Dim DesignedSection As String
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Design.Click
+    Private Sub Design_Click(sender As Object, e As EventArgs) Handles Design.Click
 
         Dim SectionStrings As DataRow = ImportXML.SectionFetch(ListBox1.SelectedItem())
         CheckedListBox1.Items.Clear()
@@ -10,7 +10,7 @@ Public Class PurlinDesignForm
 
         ' Text boxes are converted to Single implicitly, so each must hold a number in the current
         ' culture's format.
-        Dim SheeLL As Single = SheetLoad.Text
+        Dim SheetLL As Single = SheetLoad.Text
         Dim LiveLL As Single
         ' With Auto checked, the value typed in LiveLoad is ignored and the live load comes from
         ' the slope.
@@ -25,23 +25,23 @@ Public Class PurlinDesignForm
         Dim WindLoad As Single = CSng(TextBox2.Text) * CSng(TextBox1.Text)
         Select Case ComboBox1.SelectedItem
             Case "ISA"
-                Label6.Text = PurlinDesign.Angle_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISA20x20x3", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.Angle_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISA20x20x3", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "ISMB"
-                Label6.Text = PurlinDesign.C_I_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISMB100", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.C_I_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISMB100", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "ISMC"
-                Label6.Text = PurlinDesign.C_I_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISMC75", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.C_I_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISMC75", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "ISB"
-                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISB25X25X2.6", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISB25X25X2.6", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "PIPE"
-                Label6.Text = PurlinDesign.Pipe_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISNB15L", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.Pipe_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "ISNB15L", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "TATA_BOX"
-                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_25X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_25X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "TATA_SQUARE"
-                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_25X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_25X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "TATA_RECTANGLE"
-                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_50X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_50X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
             Case "TATA_SQ_RECT"
-                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheeLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_25X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
+                Label6.Text = PurlinDesign.Box_Design(WindLoad, SheetLL, LiveLL, RoofSlope.Text, PurlinSpacing.Text, PurlinSpan.Text, 250, Deflection.Text, "TATABOX_25X25X2", SlendernessCheckBox.Checked, CheckedListBox1)
         End Select
 
         ' This moves the caret to the end so the newest calculation lines are visible.
@@ -72,7 +72,7 @@ Public Class PurlinDesignForm
     ''' The dataset must be filled before ComboBox1.SelectedIndex is set. Setting the index fires
     ''' SelectedIndexChanged, which reads the section lists.
     ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub PurlinDesignForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         ImportXML.DatasetFill("Indian.xml")
         AutoLL.Checked = True
         fyCombo.SelectedIndex = 0
