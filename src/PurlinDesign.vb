@@ -1072,7 +1072,7 @@ Module PurlinDesign
                                Optional SlendernessCheck As Boolean = True, Optional OPCListBox As CheckedListBox = Nothing) As String
 
 
-        Dim AL As DataRow = ImportXML.SectionFetch(Section)
+        Dim PS As DataRow = ImportXML.SectionFetch(Section)
         Dim Z33 As Single
         Dim Md33, Md22 As Double
 
@@ -1087,7 +1087,7 @@ Module PurlinDesign
                 Next
             End If
 
-            Section = AL("LABEL")
+            Section = PS("LABEL")
             If Not IsNothing(OPCListBox) Then
                 OPCListBox.Items.Add("", False)
                 OPCListBox.Items.Add("- Trial Section: " & Section & " -", False)
@@ -1101,13 +1101,13 @@ Module PurlinDesign
 
 
             ' Outside diameter and design wall thickness, in mm.
-            Dim OD As Single = AL("OD") * 10
-            Dim Tdes As Single = AL("TDES") * 10
-            Dim A As Single = AL("A") * 100
-            Dim I33 As Single = AL("I33") * 10000
-            Z33 = AL("Z33") * 1000
-            Dim AS2 As Single = AL("AS2") * 100
-            Dim R33 As Single = AL("R33") * 10
+            Dim OD As Single = PS("OD") * 10
+            Dim Tdes As Single = PS("TDES") * 10
+            Dim A As Single = PS("A") * 100
+            Dim I33 As Single = PS("I33") * 10000
+            Z33 = PS("Z33") * 1000
+            Dim AS2 As Single = PS("AS2") * 100
+            Dim R33 As Single = PS("R33") * 10
 
             Dim GM0 As Double = 1.1
             'Determination Of the DEAD and Live Load
@@ -1176,12 +1176,12 @@ Module PurlinDesign
                 Safe_Checks_Display.Add(String.Format("Section Modulus({0}) > Required({1})", Math.Round(Z33Corroded / 1000, 3), Math.Round(Zreqd33 / 1000, 3)), False)
                 WriteCalc(String.Format("Section Modulus({0}) > Required({1})", Math.Round(Z33Corroded / 1000, 3), Math.Round(Zreqd33 / 1000, 3)), True)
                 Dim NextSection As DataRow = ImportXML.NextSectionFetch(Section)
-                If NextSection("LABEL") = AL("LABEL") Then
+                If NextSection("LABEL") = PS("LABEL") Then
                     MsgBox("List of Sections Ended")
                     WriteCalc("No More Sections Left", True)
                     Exit Do
                 Else
-                    AL = NextSection
+                    PS = NextSection
                     Continue Do
                 End If
             Else
@@ -1216,12 +1216,12 @@ Module PurlinDesign
 
                     Safe_Checks_Design.Add("Slenderness Check 33", False)
                     Dim NextSection As DataRow = ImportXML.NextSectionFetch(Section)
-                    If NextSection("LABEL") = AL("LABEL") Then
+                    If NextSection("LABEL") = PS("LABEL") Then
                         MsgBox("List of Sections Ended")
                         WriteCalc("No More Sections Left", True)
                         Exit Do
                     Else
-                        AL = NextSection
+                        PS = NextSection
                         Continue Do
                     End If
                 End If
@@ -1265,12 +1265,12 @@ Module PurlinDesign
                 Safe_Checks_Display.Add("Moment Interaction " & Math.Round(Mint, 3).ToString & "<1", False)
                 WriteCalc("Moment Interaction" & "(" & Math.Round(Mint, 3) & ")" & " > 1", True)
                 Dim NextSection As DataRow = ImportXML.NextSectionFetch(Section)
-                If NextSection("LABEL") = AL("LABEL") Then
+                If NextSection("LABEL") = PS("LABEL") Then
                     MsgBox("List of Sections Ended")
                     WriteCalc("No More Sections Left", True)
                     Exit Do
                 Else
-                    AL = NextSection
+                    PS = NextSection
                     Continue Do
                 End If
             End If
@@ -1321,12 +1321,12 @@ Module PurlinDesign
 
                 WriteCalc("Allowable Deflection " & "Span/" & Deflection & " mm" & " = " & Math.Round(Dallow33, 3) & " > " & "Actual Deflection " & "(" & Math.Round(D33, 3) & " mm)", True)
                 Dim NextSection As DataRow = ImportXML.NextSectionFetch(Section)
-                If NextSection("LABEL") = AL("LABEL") Then
+                If NextSection("LABEL") = PS("LABEL") Then
                     MsgBox("List of Sections Ended")
                     WriteCalc("No More Sections Left", True)
                     Exit Do
                 Else
-                    AL = NextSection
+                    PS = NextSection
                 End If
             End If
         Loop
