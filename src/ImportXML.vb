@@ -16,11 +16,10 @@ Module ImportXML
     Public Sub DatasetFill(filename As String)
         Dataset1.ReadXml(filename)
 
-        Dim dt As DataTable = Dataset1.Tables("STEEL_CHANNEL")
         ' ISMC refers to the dataset's own table, so the removals below change that table.
-        ISMC = dt
+        ISMC = Dataset1.Tables("STEEL_CHANNEL")
         Dim rowstodelete As New List(Of DataRow)
-        For Each row As DataRow In dt.Rows
+        For Each row As DataRow In ISMC.Rows
             If Left(row("LABEL"), 4) <> "ISMC" Then
                 rowstodelete.Add(row)
             End If
@@ -32,8 +31,7 @@ Module ImportXML
             ISMC.Rows.Remove(row)
         Next
 
-        Dim dt1 As DataTable = Dataset1.Tables("STEEL_I_SECTION")
-        ISMB = dt1
+        ISMB = Dataset1.Tables("STEEL_I_SECTION")
         rowstodelete = New List(Of DataRow)
         For Each row As DataRow In ISMB.Rows
             If Left(row("LABEL"), 4) <> "ISMB" Then
@@ -95,10 +93,8 @@ Module ImportXML
     Public Function DataTableToSectionList(DT As DataTable) As List(Of String)
         Dim resList As New List(Of String)
 
-        Dim column(0) As DataColumn
-        column(0) = DT.Columns("LABEL")
         ' Rows.Find needs LABEL as the primary key. Duplicate labels make this assignment throw.
-        DT.PrimaryKey = column
+        DT.PrimaryKey = {DT.Columns("LABEL")}
 
         For Each row As DataRow In DT.Rows
             resList.Add(row("Label"))
@@ -113,9 +109,7 @@ Module ImportXML
         Return SectionTypeDT
     End Function
     Public Function SectionFetch(section As String) As DataRow
-        Dim resRow As DataRow = FamilyOf(section).Rows.Find(section)
-
-        Return resRow
+        Return FamilyOf(section).Rows.Find(section)
     End Function
     Public Function NextSectionFetch(section As String) As DataRow
         Dim DT As DataTable = FamilyOf(section)
@@ -125,8 +119,7 @@ Module ImportXML
         ' the XML by ascending size. The last row returns itself, and an unknown label (index -1)
         ' returns the first row.
         If DT.Rows.IndexOf(resRow) < DT.Rows.Count - 1 Then
-            Dim resvalue As DataRow = DT.Rows.Item(DT.Rows.IndexOf(resRow) + 1)
-            Return resvalue
+            Return DT.Rows.Item(DT.Rows.IndexOf(resRow) + 1)
         Else
             Return resRow
         End If
@@ -137,8 +130,7 @@ Module ImportXML
 
         ' An unknown label gives index -1 and returns Nothing. The first row returns itself.
         If DT.Rows.IndexOf(resRow) > 0 Then
-            Dim resvalue As DataRow = DT.Rows.Item(DT.Rows.IndexOf(resRow) - 1)
-            Return resvalue
+            Return DT.Rows.Item(DT.Rows.IndexOf(resRow) - 1)
         Else
             Return resRow
         End If

@@ -55,7 +55,7 @@ Public Class PurlinDesignForm
             ' Any result other than "Unable to Design" must begin with this 17-character prefix,
             ' so "Designed Safely  ISMC75" leaves "ISMC75". The remaining name is stored for Check
             ' Next Section and selected in the section list.
-            Dim substr = New String("Designed Safely  ").Length
+            Dim substr = "Designed Safely  ".Length
             DesignedSection = Label6.Text.Substring(substr)
             ListBox1.SelectedItem = DesignedSection
         End If
@@ -239,7 +239,7 @@ Public Class PurlinDesignForm
         If Label6.Text = "Unable to Design" Then
             DesignedSection = ""
         Else
-            Dim substr = New String("Designed Safely  ").Length
+            Dim substr = "Designed Safely  ".Length
             DesignedSection = Label6.Text.Substring(substr)
             ListBox1.SelectedItem = DesignedSection
         End If

@@ -315,13 +315,12 @@ Module WindCalculations
         Return CpeArray
     End Function
     Public Function CpeWallConvert(ByVal CpeArray() As Double) As Dictionary(Of String, Double)
-        Dim CpeDict As New Dictionary(Of String, Double) From {
+        Return New Dictionary(Of String, Double) From {
                 {"A", CpeArray(0)},
                 {"B", CpeArray(1)},
                 {"C", CpeArray(2)},
                 {"D", CpeArray(3)}
         }
-        Return CpeDict
     End Function
     Public Function Interpolate(ByVal X1 As Double, ByVal X2 As Double, ByVal Y1 As Double, ByVal Y2 As Double, ByVal X As Double) As Double
         ' Straight line through (X1,Y1) and (X2,Y2) evaluated at X, with no clamping, so X outside
@@ -368,9 +367,7 @@ Module WindCalculations
             {"G", 0},
             {"H", 0}}
         End If
-        Dim CpeArray As Array = CpeRoofAngleInterpolate(CpePitched, RAngle)
-        Dim CpeDict As Dictionary(Of String, Double) = CpePitchedWindAngleInterpolate(CpeArray, WAngle)
-        Return CpeDict
+        Return CpePitchedWindAngleInterpolate(CpeRoofAngleInterpolate(CpePitched, RAngle), WAngle)
     End Function
     ''' <summary>
     ''' Picks the nearest table keys below and above RAngle and interpolates between them. The
@@ -426,12 +423,11 @@ Module WindCalculations
         Dim F As Double = Interpolate(0, 90, Q_HGFE, F_LKJI, WAngle)
         Dim G As Double = Interpolate(0, 90, Q_LKJI, F_HGFE, WAngle)
         Dim H As Double = Interpolate(0, 90, Q_LKJI, F_LKJI, WAngle)
-        Dim CpeDictEFGH As Dictionary(Of String, Double) = New Dictionary(Of String, Double) From {
+        Return New Dictionary(Of String, Double) From {
             {"E", E},
             {"F", F},
             {"G", G},
             {"H", H}}
-        Return CpeDictEFGH
     End Function
     Public Function CpeMonoRoof(ByVal BH As Double, ByVal BW As Double, ByVal RAngle As Double, ByVal WAngle As Double, ByVal Invert As Double) As Dictionary(Of String, Double)
         CpeMono.Clear()
@@ -514,10 +510,9 @@ Module WindCalculations
             End If
 
         End If
-        CpeWindwardDict = New Dictionary(Of String, Double) From {
+        Return New Dictionary(Of String, Double) From {
             {"H", Hnew},
             {"L", Lnew}}
-        Return CpeWindwardDict
     End Function
     ''' <summary>
     ''' Applies Cpi with both signs to every face and returns the largest magnitude. For example,
