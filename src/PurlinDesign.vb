@@ -120,7 +120,7 @@ Module PurlinDesign
             WriteCalc("WindLoad along 33 : " & String.Format("{0} kN/m", Math.Round(WindL / 1000, 3)), True)
 
 
-            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(CSng(SW), SL, LL, WindL)
+            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(SW, SL, LL, WindL)
             ' The wind term is passed as 0 for the 22 axis, so only gravity components enter its
             ' combinations.
             Dim Loads22 As Dictionary(Of String, Single) = LoadCombinations(SW22, SL22, LL22, 0)
@@ -531,7 +531,7 @@ Module PurlinDesign
             '+ve according to the direction in FBD the direction is not along the section normal
             Dim WindL As Single = Pressure_Nperm2 * PurlinSpacing_m
 
-            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(CSng(SW), SL, LL, WindL)
+            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(SW, SL, LL, WindL)
             Dim Loads22 As Dictionary(Of String, Single) = LoadCombinations(SW22, SL22, LL22, 0)
 
 
@@ -788,7 +788,7 @@ Module PurlinDesign
             WriteCalc("WindLoad along 33 : " & String.Format("{0} kN/m", Math.Round(WindL / 1000, 3)), True)
 
 
-            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(CSng(SW), SL, LL, WindL)
+            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(SW, SL, LL, WindL)
             Dim Loads22 As Dictionary(Of String, Single) = LoadCombinations(SW22, SL22, LL22, 0)
 
             Dim Udes As Single = Loads33("Strength")
@@ -1140,7 +1140,7 @@ Module PurlinDesign
             WriteCalc("WindLoad along 33 : " & String.Format("{0} kN/m", Math.Round(WindL / 1000, 3)), True)
 
 
-            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(CSng(SW), SL, LL, WindL)
+            Dim Loads33 As Dictionary(Of String, Single) = LoadCombinations(SW, SL, LL, WindL)
             Dim Loads22 As Dictionary(Of String, Single) = LoadCombinations(SW22, SL22, LL22, 0)
 
             Dim Udes As Single = Loads33("Strength")
